@@ -4,7 +4,7 @@
 ' separated by tabs. A computer with no file is switched off.
 Module WmiShares
     Public Function GetObject(ByVal PathName As String) As Object
-        Dim computer As String = Text.RegularExpressions.Regex.Match(PathName, "[/\\]{2}([^/\\]+)[/\\]").Groups(1).Value
+        Dim computer As String = Text.RegularExpressions.Regex.Match(PathName, "^winmgmts:(?:\{[^}]*\}!)?[/\\]{2}([^/\\]*)").Groups(1).Value
         Dim file As String = IO.Path.Combine(If(Environment.GetEnvironmentVariable("SHARE_COMPUTERS"), ""), computer)
         If computer = "" OrElse Not IO.File.Exists(file) Then
             Throw New Runtime.InteropServices.COMException("The RPC server is unavailable.", &H800706BA)
