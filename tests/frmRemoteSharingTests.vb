@@ -101,7 +101,7 @@ Public Class frmRemoteSharingTests
         Form.ListView1.Items(0).Selected = True
         GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Form.ListView1, {EventArgs.Empty})
         For wait As Integer = 1 To 50
-            If File.Exists(log) Then Exit For
+            If File.Exists(log) AndAlso File.ReadAllText(log).EndsWith(vbLf) Then Exit For
             Threading.Thread.Sleep(100)
         Next
         Assert.Equal({"\\PC1\Team Data"}, File.ReadAllLines(log))
