@@ -6,7 +6,7 @@ Module WmiShares
     Public Function GetObject(ByVal PathName As String) As Object
         Dim computer As String = Text.RegularExpressions.Regex.Match(PathName, "^winmgmts:(?:\{[^}]*\}!)?[/\\]{2}([^/\\]*)").Groups(1).Value
         Dim file As String = IO.Path.Combine(If(Environment.GetEnvironmentVariable("SHARE_COMPUTERS"), ""), computer)
-        If computer = "" OrElse Not IO.File.Exists(file) Then
+        If Not IO.File.Exists(file) Then
             Throw New Runtime.InteropServices.COMException("The RPC server is unavailable.", &H800706BA)
         End If
         Return New Win32ShareClass(file)
