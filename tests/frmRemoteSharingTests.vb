@@ -66,6 +66,11 @@ Public Class frmRemoteSharingTests
         Form.Button1.PerformClick()
         Assert.Equal({"Folder aready shared"}, Messages)
         Assert.Equal({"Docs" & vbTab & "E:\Docs" & vbTab & "Team docs"}, IO.File.ReadAllLines(file))
+
+        Form.TextBox2.Text = "Docs?"
+        Form.Button1.PerformClick()
+        Assert.StartsWith("Error occured while trying to create shares on remote pc.", Messages(1))
+        Assert.Equal({"Docs" & vbTab & "E:\Docs" & vbTab & "Team docs"}, IO.File.ReadAllLines(file))
     End Sub
 
     <Fact>
@@ -98,8 +103,10 @@ Public Class frmRemoteSharingTests
         File.WriteAllLines(Path.Combine(Computers, "PC1"), {"Team Data" & vbTab & "D:\Team" & vbTab})
         Form.TextBox1.Text = "PC1"
         Form.Button2.PerformClick()
+        Dim doubleClick = GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        doubleClick.Invoke(Form.ListView1, {EventArgs.Empty})
         Form.ListView1.Items(0).Selected = True
-        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Form.ListView1, {EventArgs.Empty})
+        doubleClick.Invoke(Form.ListView1, {EventArgs.Empty})
         For wait As Integer = 1 To 50
             If File.Exists(log) AndAlso File.ReadAllText(log).EndsWith(vbLf) Then Exit For
             Threading.Thread.Sleep(100)

@@ -29,7 +29,7 @@ Public Class frmRemoteSharing
             ' loop stops at the first name match.
             For Each item In win32_ShareResults
                 'Check if the Share already exist
-                If item.name = strShareName Then
+                If LCase(item.name) = LCase(strShareName) Then
                     CreateShareExists = True
                     Exit For
                 Else
@@ -44,6 +44,9 @@ Public Class frmRemoteSharing
 
                 'create your parameters for the create method
                 Dim ShareParams As Integer = wmiShare.Create(strPath, strShareName, 0, 25, shareinfo)
+                If ShareParams <> 0 Then
+                    MsgBox("Error occured while trying to create shares on remote pc." & vbNewLine & "Check if you have the necessary rights and/or that the share name and path are valid." & vbNewLine & "Win32_Share.Create returned " & ShareParams)
+                End If
             Else
                 MsgBox("Folder aready shared")
             End If
@@ -156,7 +159,9 @@ Public Class frmRemoteSharing
     Private Sub ListView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.DoubleClick
         ' Builds a quoted UNC path so names with spaces survive; computer SRV1 and share Data give
         ' explorer.exe "\\SRV1\Data".
-        Shell("explorer.exe ""\\" & ComputerName & "\" & ListView1.SelectedItems.Item(0).Text & """", AppWinStyle.NormalFocus)
+        If ListView1.SelectedItems.Count > 0 Then
+            Shell("explorer.exe ""\\" & ComputerName & "\" & ListView1.SelectedItems.Item(0).Text & """", AppWinStyle.NormalFocus)
+        End If
     End Sub
 
 #End Region
