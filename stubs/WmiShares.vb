@@ -39,10 +39,9 @@ Module WmiShares
             Return InstancesOf("Win32_Share").FindAll(Function(share) share.Name = name)
         End Function
 
-        ''' <summary>Shares the folder and answers 0; a name with a character Windows refuses answers 9, a name already shared, in any case, 22.</summary>
+        ''' <summary>Shares the folder and answers 0, or 9 for a name with a character Windows refuses.</summary>
         Public Function Create(ByVal Path As String, ByVal Name As String, ByVal Type As Integer, ByVal MaximumAllowed As Integer, ByVal Description As String) As Integer
             If Name.IndexOfAny("""/\[]:|<>+=;,?*".ToCharArray()) >= 0 Then Return 9
-            If InstancesOf("Win32_Share").Exists(Function(share) String.Equals(share.Name, Name, StringComparison.OrdinalIgnoreCase)) Then Return 22
             Dim lines As New List(Of String)(IO.File.ReadAllLines(File))
             lines.Add(Name & vbTab & Path & vbTab & Description)
             IO.File.WriteAllLines(File, lines)
