@@ -24,9 +24,9 @@ Module modMain
             Application.EnableVisualStyles()
             Application.VisualStyleState = System.Windows.Forms.VisualStyles.VisualStyleState.ClientAndNonClientAreasEnabled
 
-            Dim x_abstraction As New frmRemoteSharing()
+            Dim frm As New frmRemoteSharing()
 
-            x_abstraction.ShowDialog()
+            frm.ShowDialog()
         End If
     End Sub
 End Module
