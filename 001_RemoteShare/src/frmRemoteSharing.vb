@@ -60,7 +60,7 @@ Public Class frmRemoteSharing
             Dim wmiService
             Dim objItem As ListViewItem
             Dim objResults
-            Dim Object1
+            Dim objShare
 
             ' Clearing first means a failed query leaves an empty list rather than the previous
             ' computer's shares.
@@ -72,14 +72,14 @@ Public Class frmRemoteSharing
             'run a query to get your created Share
             objResults = wmiService.InstancesOf("Win32_Share")
 
-            For Each Object1 In objResults
+            For Each objShare In objResults
 
                 'create your listviewitem from the value returned
                 objItem = New ListViewItem
                 With objItem
-                    .Text = Object1.name
-                    .SubItems.Add(Object1.path)
-                    .SubItems.Add(Object1.description)
+                    .Text = objShare.name
+                    .SubItems.Add(objShare.path)
+                    .SubItems.Add(objShare.description)
                 End With
 
                 ' The list sorts ascending, so rows appear by name whatever order WMI returns.
@@ -98,17 +98,17 @@ Public Class frmRemoteSharing
 
         Try
             'Set up our WMI query to return an object of Win32_Share
-            Dim managementObjectSearcher = GetObject("winmgmts:{impersonationLevel=impersonate}!\\" & computername & "\root\cimv2")
+            Dim wmiService = GetObject("winmgmts:{impersonationLevel=impersonate}!\\" & computername & "\root\cimv2")
             ' The name goes inside a quoted WQL string, so backslashes are doubled first and
             ' quotes escaped second; the reverse order would double the backslash added before
             ' each quote. O'Brien becomes O\'Brien.
-            Dim objResults = managementObjectSearcher.ExecQuery("SELECT * FROM Win32_Share WHERE Name = '" & Replace(Replace(shareName, "\", "\\"), "'", "\'") & "'")
-            Dim Object1
+            Dim objResults = wmiService.ExecQuery("SELECT * FROM Win32_Share WHERE Name = '" & Replace(Replace(shareName, "\", "\\"), "'", "\'") & "'")
+            Dim objShare
 
             'Loop through our collection of shares
-            For Each Object1 In objResults
+            For Each objShare In objResults
                 'Remove share from remote Machine
-                Object1.Delete()
+                objShare.Delete()
             Next
         Catch ex As Exception
             MsgBox("Error occured while trying to remove shares on remote pc." & vbNewLine & "Check if you have the necessary rights and/or that the pc is turned on." & vbNewLine & ex.ToString)
