@@ -43,9 +43,9 @@ Public Class frmRemoteSharing
                 Dim wmiShare = wmiService.Get("Win32_Share")
 
                 'create your parameters for the create method
-                Dim ShareParams As Integer = wmiShare.Create(strPath, strShareName, 0, 25, shareinfo)
-                If ShareParams <> 0 Then
-                    MsgBox("Error occured while trying to create shares on remote pc." & vbNewLine & "Check if you have the necessary rights and/or that the share name and path are valid." & vbNewLine & "Win32_Share.Create returned " & ShareParams)
+                Dim ReturnValue As Integer = wmiShare.Create(strPath, strShareName, 0, 25, shareinfo)
+                If ReturnValue <> 0 Then
+                    MsgBox("Error occured while trying to create shares on remote pc." & vbNewLine & "Check if you have the necessary rights and/or that the share name and path are valid." & vbNewLine & "Win32_Share.Create returned " & ReturnValue)
                 End If
             Else
                 MsgBox("Folder aready shared")
